@@ -61,12 +61,12 @@ Public Class frmAppUpdate
         Using sw As StreamWriter = fi.CreateText()
             sw.WriteLine("Dim objFso : Set objFso= CreateObject(""Scripting.FileSystemObject"")")
             sw.WriteLine("Dim oShell : Set oShell = CreateObject(""WScript.Shell"")")
-            sw.WriteLine("path  = ""taskkill /im """"" & Form1.appName & ".exe"""" /f""")
+            sw.WriteLine("path  = ""taskkill /im """"" & appName & ".exe"""" /f""")
             sw.WriteLine("oShell.Run path, , True")
             sw.WriteLine("WScript.Sleep 4000")
-            sw.WriteLine("objFso.DeleteFile """ & Form1.appPath & """")
-            sw.WriteLine("objFso.MoveFile """ & EXEfileName & """, """ & Form1.appPath & """")
-            sw.WriteLine("oShell.exec """ & Form1.appPath & """")
+            sw.WriteLine("objFso.DeleteFile """ & appPath & """")
+            sw.WriteLine("objFso.MoveFile """ & EXEfileName & """, """ & appPath & """")
+            sw.WriteLine("oShell.exec """ & appPath & """")
             sw.WriteLine("objFso.DeleteFile """ & filePath & """")
         End Using
         TopMost = False
