@@ -5,6 +5,11 @@ Namespace RDS_Shadow
 Public Class Form1
     Friend UpdateEXEFileLink As String
     Private ReadOnly BoldFont As New Font(SystemFonts.DefaultFont, FontStyle.Bold)
+    ''' <summary>
+    ''' Seconds of each View > Update rate item, in menu order; 0 is Disable.
+    ''' </summary>
+    Private ReadOnly Rates As Integer() = {1, 5, 10, 30, 60, 0}
+    Private RateIndex As Integer
 
     Private Sub Form1_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         LoadLang(GetSetting("RDS Shadow", "Settings", "Language", "RU"))
@@ -14,8 +19,47 @@ Public Class Form1
             DataGridView1.Columns(i + 1).HeaderText = headers(i)
         Next
         MessageForm(MSG_AppIsLoad)
+        NotifyIcon1.Icon = Icon
+        TopMost = GetSetting("RDS Shadow", "Settings", "TopMost", "False")
+        mnuTopMost.Checked = TopMost
+        SetUpdateRate(GetSetting("RDS Shadow", "Settings", "UpdateRate", "1"))
+        Dim columns = GetSetting("RDS Shadow", "Settings", "Columns", "11111")
+        For i = 0 To 4
+            ShowColumn(i, columns(i) = "1")
+        Next
         UpdateGrid()
         MessageForm("")
+        ' The autorun task starts the program with --minimized.
+        If My.Application.CommandLineArgs.Contains("--minimized") Then WindowState = FormWindowState.Minimized
+    End Sub
+
+    Private Sub Form1_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
+        MessageForm(MSG_AppIsClose)
+        SaveSetting("RDS Shadow", "Settings", "TopMost", TopMost)
+        SaveSetting("RDS Shadow", "Settings", "UpdateRate", RateIndex)
+        SaveSetting("RDS Shadow", "Settings", "Columns", String.Concat(mnuColumns.DropDownItems.Cast(Of ToolStripMenuItem).Select(Function(item) If(item.Checked, "1", "0"))))
+    End Sub
+
+    ''' <summary>
+    ''' Minimized, the window goes to the tray and stops refreshing. The icon stays until the window
+    ''' is back to normal, which under Mono comes a few events after the click.
+    ''' </summary>
+    Private Sub Form1_Resize(sender As Object, e As EventArgs) Handles Me.Resize
+        If WindowState <> FormWindowState.Minimized Then
+            NotifyIcon1.Visible = False
+        ElseIf Not NotifyIcon1.Visible Then
+            Timer1.Stop()
+            Hide()
+            NotifyIcon1.Visible = True
+            NotifyIcon1.ShowBalloonTip(5000, Text, MSG_AppInTray, ToolTipIcon.Info)
+        End If
+    End Sub
+
+    Private Sub NotifyIcon1_Click(sender As Object, e As EventArgs) Handles NotifyIcon1.Click
+        Show()
+        WindowState = FormWindowState.Normal
+        UpdateGrid()
+        SetUpdateRate(RateIndex)
     End Sub
 
     ''' <summary>
@@ -23,12 +67,60 @@ Public Class Form1
     ''' </summary>
     Friend Sub UpdateGrid()
         GetInfo()
+        ' The selected sessions stay selected, so the actions reach the sessions the admin chose.
+        Dim selected = DataGridView1.SelectedRows.Cast(Of DataGridViewRow).Select(Function(r) r.Cells(0).Value).ToList()
         DataGridView1.Rows.Clear()
         If UserData Is Nothing Then Exit Sub
         For Each data As String() In UserData
             Dim row = DataGridView1.Rows(DataGridView1.Rows.Add(data))
             If data(0) = MyActiveUserID Then row.DefaultCellStyle.Font = BoldFont
         Next
+        If selected.Count = 0 Then Exit Sub
+        For Each row As DataGridViewRow In DataGridView1.Rows
+            row.Selected = selected.Contains(row.Cells(0).Value)
+        Next
+    End Sub
+
+    Private Sub UpdateNow(sender As Object, e As EventArgs) Handles mnuUpdateNow.Click, Timer1.Tick
+        UpdateGrid()
+    End Sub
+
+    Private Sub mnuRate_Click(sender As Object, e As EventArgs) Handles mnuRate1.Click, mnuRate5.Click, mnuRate10.Click, mnuRate30.Click, mnuRate60.Click, mnuRateOff.Click
+        SetUpdateRate(mnuUpdateRate.DropDownItems.IndexOf(sender))
+    End Sub
+
+    ''' <summary>
+    ''' Runs Timer1 at the rate of the Update rate item at index, or stops it, and checks that item.
+    ''' </summary>
+    Private Sub SetUpdateRate(index As Integer)
+        RateIndex = index
+        For i = 0 To Rates.Length - 1
+            CType(mnuUpdateRate.DropDownItems(i), ToolStripMenuItem).Checked = i = index
+        Next
+        Timer1.Enabled = Rates(index) > 0
+        If Timer1.Enabled Then Timer1.Interval = Rates(index) * 1000
+    End Sub
+
+    Private Sub mnuColumn_Click(sender As Object, e As EventArgs) Handles mnuColIP.Click, mnuColClient.Click, mnuColState.Click, mnuColLogon.Click, mnuColActivity.Click
+        ShowColumn(mnuColumns.DropDownItems.IndexOf(sender), Not sender.Checked)
+    End Sub
+
+    ''' <summary>
+    ''' Columns item index (0 is IP) shows or hides grid column index + 2, and carries the check.
+    ''' </summary>
+    Private Sub ShowColumn(index As Integer, visible As Boolean)
+        CType(mnuColumns.DropDownItems(index), ToolStripMenuItem).Checked = visible
+        DataGridView1.Columns(index + 2).Visible = visible
+    End Sub
+
+    Private Sub mnuTopMost_Click(sender As Object, e As EventArgs) Handles mnuTopMost.Click
+        TopMost = Not TopMost
+        mnuTopMost.Checked = TopMost
+    End Sub
+
+    Private Sub mnuLanguage_Click(sender As Object, e As EventArgs) Handles mnuRU.Click, mnuEN.Click
+        SaveSetting("RDS Shadow", "Settings", "Language", sender.Text)
+        Application.Restart()
     End Sub
 
     ''' <summary>

@@ -21,4 +21,29 @@ Module Helpers
         form.Show()
         Return form
     End Function
+
+    ''' <summary>
+    ''' Lets the window manager's answers arrive until done, for three seconds at most.
+    ''' </summary>
+    Sub WaitFor(done As Func(Of Boolean))
+        Dim deadline = Now.AddSeconds(3)
+        Do Until done() OrElse Now > deadline
+            Application.DoEvents()
+            Threading.Thread.Sleep(20)
+        Loop
+    End Sub
 End Module
+
+''' <summary>
+''' A test of the window: it ends with every window closed and no saved settings.
+''' </summary>
+Public MustInherit Class WindowTest
+    Implements IDisposable
+
+    Sub Dispose() Implements IDisposable.Dispose
+        For Each form In Application.OpenForms.Cast(Of Form).ToList()
+            form.Close()
+        Next
+        If GetAllSettings("RDS Shadow", "Settings") IsNot Nothing Then DeleteSetting("RDS Shadow")
+    End Sub
+End Class

@@ -1,4 +1,5 @@
 Public Class SessionListTests
+    Inherits WindowTest
     <Fact>
     Sub MainWindowListsTheUserSessions()
         WriteSessions("1;Connected;;;;;;", "2;Active;alice;CORP;PC-ALICE;192.0.2.10;3600;5",
