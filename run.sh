@@ -13,6 +13,6 @@ if [ -z "$RDS_SESSIONS" ]; then RDS_SESSIONS=/tmp/rds-sessions.txt; cp stubs/ses
 export RDS_SESSIONS
 case $1 in
 test) xvfb-run -a sh -c 'openbox >/dev/null 2>&1 & dotnet test tests' ;;
-start) dotnet build src -o build && cd build && exec mono App.exe "${@:2}" ;;
+start) dotnet build src -o build && dotnet build stubs/ScheduleService -o build && cd build && exec mono App.exe "${@:2}" ;;
 *) echo "usage: bash run.sh test|start [--minimized]" >&2; exit 2 ;;
 esac

@@ -10,6 +10,7 @@ Public Class Form1
     ''' </summary>
     Private ReadOnly Rates As Integer() = {1, 5, 10, 30, 60, 0}
     Private RateIndex As Integer
+    Private Const PolicyKey = "HKEY_LOCAL_MACHINE\SOFTWARE\Policies\Microsoft\Windows NT\Terminal Services"
 
     Private Sub Form1_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         LoadLang(GetSetting("RDS Shadow", "Settings", "Language", "RU"))
@@ -27,6 +28,9 @@ Public Class Form1
         For i = 0 To 4
             ShowColumn(i, columns(i) = "1")
         Next
+        OS = Environment.OSVersion.Version.ToString(2)
+        ShowShadowStatus()
+        ShowAutorun()
         UpdateGrid()
         MessageForm("")
         ' The autorun task starts the program with --minimized.
@@ -121,6 +125,40 @@ Public Class Form1
     Private Sub mnuLanguage_Click(sender As Object, e As EventArgs) Handles mnuRU.Click, mnuEN.Click
         SaveSetting("RDS Shadow", "Settings", "Language", sender.Text)
         Application.Restart()
+    End Sub
+
+    Private Sub mnuShadow_Click(sender As Object, e As EventArgs) Handles mnuShadowFull.Click, mnuShadowOff.Click
+        My.Computer.Registry.SetValue(PolicyKey, "Shadow", If(sender Is mnuShadowFull, 2, 0), Microsoft.Win32.RegistryValueKind.DWord)
+        ShowShadowStatus()
+    End Sub
+
+    ''' <summary>
+    ''' The status bar tells the shadowing policy, Shadow 0 to 4 (no value acts as 1), or that this
+    ''' OS, Windows 8 (6.2) or older, lacks shadowing.
+    ''' </summary>
+    Private Sub ShowShadowStatus()
+        If OS = "6.2" Then
+            ToolStripStatusLabel1.Text = MSG_RDPShadowingStatus6
+        ElseIf New Version(OS) < New Version(6, 2) Then
+            ToolStripStatusLabel1.Text = MSG_RDPShadowingStatus7
+        Else
+            Dim texts = {MSG_RDPShadowingStatus1, MSG_RDPShadowingStatus2, MSG_RDPShadowingStatus3, MSG_RDPShadowingStatus4, MSG_RDPShadowingStatus5}
+            ToolStripStatusLabel1.Text = texts(If(My.Computer.Registry.GetValue(PolicyKey, "Shadow", 1), 1))
+        End If
+    End Sub
+
+    Private Sub mnuAutorun_Click(sender As Object, e As EventArgs) Handles mnuAutorunOn.Click, mnuAutorunOff.Click
+        If sender Is mnuAutorunOn Then CreateTaskSchedule() Else RemoveTaskSchedule()
+        ShowAutorun()
+    End Sub
+
+    Private Sub ShowAutorun()
+        mnuAutorunOn.Checked = GetTaskSchedule()
+        mnuAutorunOff.Checked = Not mnuAutorunOn.Checked
+    End Sub
+
+    Private Sub mnuSysInfo_Click(sender As Object, e As EventArgs) Handles mnuSysInfo.Click
+        frmInfo.ShowDialog()
     End Sub
 
     ''' <summary>

@@ -32,6 +32,20 @@ Module Helpers
             Threading.Thread.Sleep(20)
         Loop
     End Sub
+
+    ''' <summary>
+    ''' Once a window that matches opens, runs answer on it; for modal windows, opened after this.
+    ''' </summary>
+    Sub OnDialog(match As Func(Of Form, Boolean), answer As Action(Of Form))
+        Dim timer As New Timer With {.Interval = 50}
+        AddHandler timer.Tick, Sub()
+                                   Dim dialog = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(f) f.Visible AndAlso match(f))
+                                   If dialog Is Nothing Then Return
+                                   timer.Dispose()
+                                   answer(dialog)
+                               End Sub
+        timer.Start()
+    End Sub
 End Module
 
 ''' <summary>
