@@ -14,6 +14,9 @@ Public Class Form1
 
     Private Sub Form1_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         LoadLang(GetSetting("RDS Shadow", "Settings", "Language", "RU"))
+        For Each item As ToolStripItem In ContextMenuStrip1.Items
+            AddHandler item.Click, AddressOf SessionAction_Click
+        Next
         Dim headers = {DGV_Name_Col0, DGV_Name_Col1, DGV_Name_Col2, DGV_Name_Col3, DGV_Name_Col4, DGV_Name_Col5}
         DataGridView1.Columns(0).Visible = False
         For i = 0 To 5
@@ -125,6 +128,31 @@ Public Class Form1
     Private Sub mnuLanguage_Click(sender As Object, e As EventArgs) Handles mnuRU.Click, mnuEN.Click
         SaveSetting("RDS Shadow", "Settings", "Language", sender.Text)
         Application.Restart()
+    End Sub
+
+    ''' <summary>
+    ''' The grid's menu, filled by LoadLang: "1" connects to the selected session, "2" sends the selected
+    ''' sessions a message, "3" ends them.
+    ''' </summary>
+    Private Sub SessionAction_Click(sender As Object, e As EventArgs)
+        If DataGridView1.SelectedRows.Count = 0 Then Exit Sub
+        Select Case sender.Name
+            Case "1"
+                If DataGridView1.SelectedRows(0).Cells(4).Value = "Disconnected" Then
+                    MsgBox(MSG_UserIsNotConnected)
+                Else
+                    frmConnOptions.ShowDialog()
+                End If
+            Case "2"
+                frmSendMessage.ShowDialog()
+            Case "3"
+                If MsgBox(MSG_LogOFFSelectedUsersMSG, MsgBoxStyle.YesNo, MSG_LogOFFSelectedUsersCAP) = MsgBoxResult.Yes Then
+                    For Each row As DataGridViewRow In DataGridView1.SelectedRows
+                        LogoffSession(row.Cells(0).Value)
+                    Next
+                    UpdateGrid()
+                End If
+        End Select
     End Sub
 
     Private Sub mnuShadow_Click(sender As Object, e As EventArgs) Handles mnuShadowFull.Click, mnuShadowOff.Click

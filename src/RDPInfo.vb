@@ -27,6 +27,26 @@ Module RDPInfo
     Private Sub WTSFreeMemory(pMemory As IntPtr)
     End Sub
 
+    <DllImport("wtsapi32.dll", CharSet:=CharSet.Ansi)>
+    Private Function WTSSendMessage(hServer As IntPtr, SessionId As Int32, pTitle As String, TitleLength As Int32, pMessage As String, MessageLength As Int32, Style As Int32, Timeout As Int32, ByRef pResponse As Int32, bWait As Boolean) As Boolean
+    End Function
+    <DllImport("wtsapi32.dll")>
+    Private Function WTSLogoffSession(hServer As IntPtr, SessionId As Int32, bWait As Boolean) As Boolean
+    End Function
+
+    ''' <summary>
+    ''' Shows title and message in a message box of the session on this server, without waiting.
+    ''' </summary>
+    Public Function SendMessage(sessionId As Integer, title As String, message As String) As Boolean
+        Dim response As Integer
+        ' The lengths are in bytes of the ANSI strings; IntPtr.Zero is this server.
+        Return WTSSendMessage(IntPtr.Zero, sessionId, title, Text.Encoding.Default.GetByteCount(title), message, Text.Encoding.Default.GetByteCount(message), 0, 0, response, False)
+    End Function
+
+    Public Function LogoffSession(sessionId As Integer) As Boolean
+        Return WTSLogoffSession(IntPtr.Zero, sessionId, False)
+    End Function
+
     Public Function ListUsers(server As String) As List(Of RDPSession)
         Dim sessions As New List(Of RDPSession)
         Dim hServer = WTSOpenServer(server)

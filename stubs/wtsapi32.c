@@ -1,6 +1,8 @@
 /* Stand-in for wtsapi32.dll, the Windows Remote Desktop Services API: only the functions that
    RDPInfo calls. Sessions come from the file named by RDS_SESSIONS, one a line:
    id;state;user;domain;client;ip;logonSecondsAgo;lastInputSecondsAgo
+   A logoff deletes the session's line; a message is printed, and appended to the file named by
+   STANDIN_LOG where that is set.
    Build: gcc -shared -fPIC -o libwtsapi32.so wtsapi32.c */
 #include <stdio.h>
 #include <stdlib.h>
@@ -100,4 +102,30 @@ int WTSQuerySessionInformationA(void *server, unsigned id, int infoClass, void *
     }
     *bytes = (unsigned)strlen(*buffer) + 1;
     return 1;
+}
+
+int WTSSendMessageA(void *server, unsigned id, const char *title, unsigned titleLength, const char *message,
+                    unsigned messageLength, unsigned style, unsigned timeout, unsigned *response, int wait) {
+    char line[4096];
+    const char *log = getenv("STANDIN_LOG");
+    snprintf(line, sizeof line, "WTSSendMessage stand-in: session %u: [%.*s] %.*s\n", id, (int)titleLength, title, (int)messageLength, message);
+    fputs(line, stdout);
+    fflush(stdout);
+    FILE *f = log ? fopen(log, "a") : NULL;
+    if (f) { fputs(line, f); fclose(f); }
+    *response = 32001; /* IDASYNC: the call does not wait for an answer */
+    return 1;
+}
+
+int WTSLogoffSession(void *server, unsigned id, int wait) {
+    int n = load(), found = 0;
+    if (!n) return 0;
+    FILE *f = fopen(getenv("RDS_SESSIONS"), "w");
+    for (int i = 0; i < n; i++) {
+        Session *s = &sessions[i];
+        if (s->id == id) found = 1;
+        else fprintf(f, "%u;%s;%s;%s;%s;%s;%s;%s\n", s->id, states[s->state], s->user, s->domain, s->client, s->ip, s->logon, s->input);
+    }
+    fclose(f);
+    return found;
 }

@@ -4,14 +4,31 @@
 ''' What the tests share: the sessions file of the wtsapi32 stand-in, and the program's window.
 ''' </summary>
 Module Helpers
+    ReadOnly SessionsFile As String = Path.Combine(Path.GetTempPath(), "rds-test-sessions.txt")
+    ReadOnly StandinLog As String = Path.Combine(Path.GetTempPath(), "rds-test-standins.log")
     ''' <summary>
-    ''' Writes the sessions file that the wtsapi32 stand-in reads; times are in seconds ago.
+    ''' The text and caption of the last message box that AnswerMessageBox answered.
+    ''' </summary>
+    Friend LastMessageBox As String
+
+    ''' <summary>
+    ''' Writes the sessions file that the wtsapi32 stand-in reads (times in seconds ago), and starts
+    ''' an empty log of what the stand-ins print.
     ''' </summary>
     Sub WriteSessions(ParamArray lines As String())
-        Dim path = IO.Path.Combine(IO.Path.GetTempPath(), "rds-test-sessions.txt")
-        File.WriteAllLines(path, lines)
-        Environment.SetEnvironmentVariable("RDS_SESSIONS", path)
+        File.WriteAllLines(SessionsFile, lines)
+        Environment.SetEnvironmentVariable("RDS_SESSIONS", SessionsFile)
+        File.Delete(StandinLog)
+        Environment.SetEnvironmentVariable("STANDIN_LOG", StandinLog)
     End Sub
+
+    ''' <summary>
+    ''' What the stand-ins printed, once there are count lines or three seconds have passed.
+    ''' </summary>
+    Function StandinLines(count As Integer) As String()
+        WaitFor(Function() File.Exists(StandinLog) AndAlso File.ReadAllLines(StandinLog).Length >= count)
+        Return If(File.Exists(StandinLog), File.ReadAllLines(StandinLog), {})
+    End Function
 
     ''' <summary>
     ''' Form1's default instance, loaded and shown as the start shows it.
@@ -45,6 +62,17 @@ Module Helpers
                                    answer(dialog)
                                End Sub
         timer.Start()
+    End Sub
+
+    ''' <summary>
+    ''' Answers the next message box with result, and keeps its text and caption in LastMessageBox.
+    ''' </summary>
+    Sub AnswerMessageBox(result As DialogResult)
+        OnDialog(Function(f) f.GetType().Name = "MessageBoxForm",
+                 Sub(f)
+                     LastMessageBox = f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f) & "|" & f.Text
+                     f.DialogResult = result
+                 End Sub)
     End Sub
 End Module
 
