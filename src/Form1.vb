@@ -185,6 +185,10 @@ Public Class Form1
         mnuAutorunOff.Checked = Not mnuAutorunOn.Checked
     End Sub
 
+    Private Sub mnuReboot_Click(sender As Object, e As EventArgs) Handles mnuReboot.Click
+        frmReboot.ShowDialog()
+    End Sub
+
     Private Sub mnuSysInfo_Click(sender As Object, e As EventArgs) Handles mnuSysInfo.Click
         frmInfo.ShowDialog()
     End Sub

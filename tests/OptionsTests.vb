@@ -62,3 +62,31 @@ Public Class OptionsTests
         Assert.EndsWith(FRM_INFO_Text5 & My.Computer.Info.TotalPhysicalMemory \ 1048576 & " MB", text)
     End Sub
 End Class
+
+Public Class RebootTests
+    Inherits WindowTest
+
+    <Fact>
+    Sub RebootSchedulesShutdownAndTheCountdownCancelsIt()
+        WriteSessions()
+        Dim form = MainWindow()
+        OnDialog(Function(f) TypeOf f Is frmReboot, Sub(f As frmReboot)
+                                                        f.DateTimePicker1.Value = Now.AddMinutes(10)
+                                                        f.TextBox1.Text = "Updates"
+                                                        f.Button2.PerformClick()
+                                                    End Sub)
+        form.mnuReboot.PerformClick()
+        Assert.Matches("^shutdown\.exe stand-in: /r /t (599|600) /c Updates$", StandinLines(1).Single())
+        Dim countdown = Application.OpenForms.OfType(Of frmRestartMSG).Single()
+        Assert.Matches("^" & frmRestartMSG_label1 & " 00:(09:5\d|10:00)$", countdown.Label1.Text)
+        countdown.Button1.PerformClick()
+        Assert.Equal("shutdown.exe stand-in: /a", StandinLines(2).Last())
+        Assert.Empty(Application.OpenForms.OfType(Of frmRestartMSG))
+    End Sub
+
+    <Fact>
+    Sub ATimeAlreadyPastTodayIsTomorrows()
+        My.MyProject.Forms.frmReboot.DateTimePicker1.Value = Now.AddMinutes(-10)
+        Assert.InRange(My.MyProject.Forms.frmReboot.SecondsLeft(), 85799, 85801)
+    End Sub
+End Class
