@@ -57,9 +57,6 @@ Partial Class Form1
         Me.LabelMSG = New System.Windows.Forms.Label()
         CType(Me.DataGridView1, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.SuspendLayout()
-        '
-        'MenuStrip1
-        '
         Me.MenuStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuOptions, Me.mnuView, Me.mnuSysInfo})
         Me.mnuOptions.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuTopMost, Me.mnuConnSettings, Me.mnuReboot, Me.mnuAutorun, Me.mnuLanguage})
         Me.mnuOptions.Text = "Параметры"
@@ -101,9 +98,6 @@ Partial Class Form1
         Me.mnuColActivity.Checked = True
         Me.mnuColActivity.Text = "Активность"
         Me.mnuSysInfo.Text = "Информация о системе"
-        '
-        'DataGridView1
-        '
         Me.DataGridView1.AllowUserToAddRows = False
         Me.DataGridView1.AllowUserToDeleteRows = False
         Me.DataGridView1.AutoSizeColumnsMode = System.Windows.Forms.DataGridViewAutoSizeColumnsMode.Fill
@@ -113,21 +107,9 @@ Partial Class Form1
         Me.DataGridView1.ReadOnly = True
         Me.DataGridView1.RowHeadersVisible = False
         Me.DataGridView1.SelectionMode = System.Windows.Forms.DataGridViewSelectionMode.FullRowSelect
-        '
-        'StatusStrip1
-        '
         Me.StatusStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ToolStripStatusLabel1})
-        '
-        'NotifyIcon1
-        '
         Me.NotifyIcon1.Text = "RDS Shadow"
-        '
-        'Timer1
-        '
         Me.Timer1.Interval = 5000
-        '
-        'LabelMSG
-        '
         Me.LabelMSG.Anchor = System.Windows.Forms.AnchorStyles.None
         Me.LabelMSG.BackColor = System.Drawing.SystemColors.Info
         Me.LabelMSG.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
@@ -135,9 +117,6 @@ Partial Class Form1
         Me.LabelMSG.Size = New System.Drawing.Size(300, 60)
         Me.LabelMSG.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         Me.LabelMSG.Visible = False
-        '
-        'Form1
-        '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.ClientSize = New System.Drawing.Size(720, 400)

@@ -3,7 +3,7 @@ Namespace RDS_Shadow
 ''' The main window: the local server's Remote Desktop sessions and the actions on them.
 ''' </summary>
 Public Class Form1
-    Friend UpdateEXEFileLink As String
+    Friend UpdateEXEFileLink As String = Configuration.ConfigurationManager.AppSettings("UpdateEXEFileLink")
     Private ReadOnly BoldFont As New Font(SystemFonts.DefaultFont, FontStyle.Bold)
     ''' <summary>
     ''' Seconds of each View > Update rate item, in menu order; 0 is Disable.
@@ -36,6 +36,11 @@ Public Class Form1
         ShowAutorun()
         UpdateGrid()
         MessageForm("")
+        ' Self-update when the file at the link differs in size; a link that cannot be reached is passed over.
+        Try
+            If UpdateEXEFileLink <> "" AndAlso frmAppUpdate.GetFileSize(UpdateEXEFileLink) <> FileLen(appPath) Then frmAppUpdate.Updater()
+        Catch ex As Net.WebException
+        End Try
         ' The autorun task starts the program with --minimized.
         If My.Application.CommandLineArgs.Contains("--minimized") Then WindowState = FormWindowState.Minimized
     End Sub

@@ -10,30 +10,15 @@ Partial Class frmConnOptions
         Me.Button1 = New System.Windows.Forms.Button()
         Me.Button2 = New System.Windows.Forms.Button()
         Me.SuspendLayout()
-        '
-        'CheckBox1
-        '
         Me.CheckBox1.Location = New System.Drawing.Point(12, 12)
         Me.CheckBox1.Size = New System.Drawing.Size(330, 24)
-        '
-        'CheckBox2
-        '
         Me.CheckBox2.Location = New System.Drawing.Point(12, 42)
         Me.CheckBox2.Size = New System.Drawing.Size(330, 24)
-        '
-        'Button1
-        '
         Me.Button1.Location = New System.Drawing.Point(136, 78)
         Me.Button1.Size = New System.Drawing.Size(100, 25)
-        '
-        'Button2
-        '
         Me.Button2.DialogResult = System.Windows.Forms.DialogResult.Cancel
         Me.Button2.Location = New System.Drawing.Point(242, 78)
         Me.Button2.Size = New System.Drawing.Size(100, 25)
-        '
-        'frmConnOptions
-        '
         Me.AcceptButton = Me.Button1
         Me.CancelButton = Me.Button2
         Me.ClientSize = New System.Drawing.Size(354, 115)

@@ -8,19 +8,10 @@ Partial Class frmInfo
         Me.Label1 = New System.Windows.Forms.Label()
         Me.Button1 = New System.Windows.Forms.Button()
         Me.SuspendLayout()
-        '
-        'Label1
-        '
         Me.Label1.Location = New System.Drawing.Point(12, 9)
         Me.Label1.Size = New System.Drawing.Size(420, 90)
-        '
-        'Button1
-        '
         Me.Button1.Location = New System.Drawing.Point(347, 105)
         Me.Button1.Size = New System.Drawing.Size(85, 25)
-        '
-        'frmInfo
-        '
         Me.AcceptButton = Me.Button1
         Me.ClientSize = New System.Drawing.Size(444, 140)
         Me.Controls.Add(Me.Label1)

@@ -12,41 +12,20 @@ Partial Class frmSendMessage
         Me.Button_Send = New System.Windows.Forms.Button()
         Me.Button_Cancel = New System.Windows.Forms.Button()
         Me.SuspendLayout()
-        '
-        'Label1
-        '
         Me.Label1.Location = New System.Drawing.Point(12, 9)
         Me.Label1.Size = New System.Drawing.Size(360, 18)
-        '
-        'TextBox1
-        '
         Me.TextBox1.Location = New System.Drawing.Point(12, 30)
         Me.TextBox1.Size = New System.Drawing.Size(360, 20)
-        '
-        'Label2
-        '
         Me.Label2.Location = New System.Drawing.Point(12, 58)
         Me.Label2.Size = New System.Drawing.Size(360, 18)
-        '
-        'TextBox2
-        '
         Me.TextBox2.Location = New System.Drawing.Point(12, 79)
         Me.TextBox2.Multiline = True
         Me.TextBox2.Size = New System.Drawing.Size(360, 100)
-        '
-        'Button_Send
-        '
         Me.Button_Send.Location = New System.Drawing.Point(166, 190)
         Me.Button_Send.Size = New System.Drawing.Size(100, 25)
-        '
-        'Button_Cancel
-        '
         Me.Button_Cancel.DialogResult = System.Windows.Forms.DialogResult.Cancel
         Me.Button_Cancel.Location = New System.Drawing.Point(272, 190)
         Me.Button_Cancel.Size = New System.Drawing.Size(100, 25)
-        '
-        'frmSendMessage
-        '
         Me.CancelButton = Me.Button_Cancel
         Me.ClientSize = New System.Drawing.Size(384, 227)
         Me.Controls.Add(Me.Label1)

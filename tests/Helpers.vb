@@ -68,6 +68,7 @@ Module Helpers
     ''' Answers the next message box with result, and keeps its text and caption in LastMessageBox.
     ''' </summary>
     Sub AnswerMessageBox(result As DialogResult)
+        LastMessageBox = Nothing
         OnDialog(Function(f) f.GetType().Name = "MessageBoxForm",
                  Sub(f)
                      LastMessageBox = f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f) & "|" & f.Text

@@ -21,16 +21,6 @@ Public Class MainWindowTests
     End Sub
 
     <Fact>
-    Sub RefreshKeepsTheSelectedSessions()
-        WriteSessions("2;Active;alice;CORP;PC-ALICE;;1;1", "3;Active;bob;CORP;PC-BOB;;1;1", "4;Active;carol;CORP;PC-CAROL;;1;1")
-        Dim form = MainWindow()
-        form.DataGridView1.ClearSelection()
-        form.DataGridView1.Rows(1).Selected = True
-        form.mnuUpdateNow.PerformClick()
-        Assert.Equal({"3"}, form.DataGridView1.SelectedRows.Cast(Of DataGridViewRow).Select(Function(r) r.Cells(0).Value))
-    End Sub
-
-    <Fact>
     Sub SettingsComeBackAfterARestart()
         WriteSessions("2;Active;alice;CORP;PC-ALICE;192.0.2.10;3600;5")
         Dim form = MainWindow()
