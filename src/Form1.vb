@@ -146,10 +146,14 @@ Public Class Form1
                 If DataGridView1.SelectedRows(0).Cells(4).Value = "Disconnected" Then
                     MsgBox(MSG_UserIsNotConnected)
                 Else
-                    frmConnOptions.ShowDialog()
+                    Using dialog As New frmConnOptions
+                        dialog.ShowDialog()
+                    End Using
                 End If
             Case "2"
-                frmSendMessage.ShowDialog()
+                Using dialog As New frmSendMessage
+                    dialog.ShowDialog()
+                End Using
             Case "3"
                 If MsgBox(MSG_LogOFFSelectedUsersMSG, MsgBoxStyle.YesNo, MSG_LogOFFSelectedUsersCAP) = MsgBoxResult.Yes Then
                     For Each row As DataGridViewRow In DataGridView1.SelectedRows
@@ -191,7 +195,9 @@ Public Class Form1
     End Sub
 
     Private Sub mnuReboot_Click(sender As Object, e As EventArgs) Handles mnuReboot.Click
-        frmReboot.ShowDialog()
+        Using dialog As New frmReboot
+            dialog.ShowDialog()
+        End Using
     End Sub
 
     Private Sub mnuSysInfo_Click(sender As Object, e As EventArgs) Handles mnuSysInfo.Click

@@ -18,20 +18,22 @@ Public Class SessionActionTests
 
     <Fact>
     Sub ConnectShadowsTheSelectedSessionWithTheChosenOptions()
-        Dim form = WindowWithSelected(0)
-        Dim title As String = Nothing
-        For Each options In {({True, True}), ({False, False})}
+        Dim form = WindowWithSelected()
+        Dim titles As New List(Of String)
+        For Each row In {0, 1}
+            form.DataGridView1.ClearSelection()
+            form.DataGridView1.Rows(row).Selected = True
             OnDialog(Function(f) TypeOf f Is frmConnOptions, Sub(f As frmConnOptions)
-                                                                 title = f.Text
-                                                                 f.CheckBox1.Checked = options(0)
-                                                                 f.CheckBox2.Checked = options(1)
+                                                                 titles.Add(f.Text)
+                                                                 f.CheckBox1.Checked = row = 0
+                                                                 f.CheckBox2.Checked = row = 0
                                                                  f.Button1.PerformClick()
                                                              End Sub)
             form.ContextMenuStrip1.Items("1").PerformClick()
-            Assert.Equal(options(0), IsControl)
+            Assert.Equal(row = 0, IsControl)
         Next
-        Assert.Equal(frmConnOptions_Name & "alice]", title)
-        Assert.Equal({"mstsc.exe stand-in: /shadow:2 /control /noConsentPrompt", "mstsc.exe stand-in: /shadow:2"}, StandinLines(2))
+        Assert.Equal({frmConnOptions_Name & "alice]", frmConnOptions_Name & "bob]"}, titles)
+        Assert.Equal({"mstsc.exe stand-in: /shadow:2 /control /noConsentPrompt", "mstsc.exe stand-in: /shadow:3"}, StandinLines(2))
     End Sub
 
     <Fact>
