@@ -17,7 +17,7 @@ Public Class SessionListTests
 
     <Fact>
     Sub GetInfoAppliesTheStateRules()
-        WriteSessions("2;Active;alice;CORP;PC-ALICE;192.0.2.10;3600;29", "3;Active;bob;CORP;PC-BOB;192.0.2.11;7200;31",
+        WriteSessions("2;Active;alice;CORP;PC-ALICE;192.0.2.10;3600;27", "3;Active;bob;CORP;PC-BOB;192.0.2.11;7200;31",
                       "4;Disconnected;carol;CORP;PC-CAROL;192.0.2.12;86400;4000", "5;Active;dave;CORP;PC-DAVE;192.0.2.13;60;")
         GetInfo()
         Dim rows = UserData.Cast(Of String()).ToList()
