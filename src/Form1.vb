@@ -36,10 +36,10 @@ Public Class Form1
         ShowAutorun()
         UpdateGrid()
         MessageForm("")
-        ' Self-update when the file at the link differs in size; a link that cannot be reached is passed over.
+        ' Self-update when the file at the link differs in size; a link that cannot be reached or gives no size is passed over.
         Try
             If UpdateEXEFileLink <> "" AndAlso frmAppUpdate.GetFileSize(UpdateEXEFileLink) <> FileLen(appPath) Then frmAppUpdate.Updater()
-        Catch ex As Net.WebException
+        Catch ex As Exception
         End Try
         ' The autorun task starts the program with --minimized.
         If My.Application.CommandLineArgs.Contains("--minimized") Then WindowState = FormWindowState.Minimized

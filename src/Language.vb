@@ -176,7 +176,7 @@ Module Language
                             .DropDown.Items(0).Text = "Enable"
                             .DropDown.Items(1).Text = "Disable"
                         End With
-                        .DropDown.Items(4).Text = "Язык интерфейса"
+                        .DropDown.Items(4).Text = "Language"
                     End With
                     .Items(1).Text = "View"
                     With CType(.Items(1), ToolStripMenuItem)

@@ -12,7 +12,11 @@ Public Class frmAppUpdate
     Friend Sub Updater()
         Form1.Enabled = False
         ProgressBar1.Value = 0
-        Dim ExeSize = GetFileSize(Form1.UpdateEXEFileLink)
+        Dim ExeSize As Long
+        Try
+            ExeSize = GetFileSize(Form1.UpdateEXEFileLink)
+        Catch ex As Exception
+        End Try
         ProgressBar1.Maximum = ExeSize
         If ExeSize = Nothing Then
             Form1.Enabled = True
@@ -52,7 +56,15 @@ Public Class frmAppUpdate
             Dispose()
         End Try
     End Sub
-    Public Sub wc_DownloadCompleted()
+    Public Sub wc_DownloadCompleted(sender As Object, e As ComponentModel.AsyncCompletedEventArgs)
+        ' A download cut off part way ends shorter than the size that Updater gave the bar.
+        If e.Error IsNot Nothing OrElse e.Cancelled OrElse FileLen(Path.GetTempPath() & "rdsupdate.exe") <> ProgressBar1.Maximum Then
+            TopMost = False
+            MsgBox("Download Failed", , "RDS Update")
+            Form1.Enabled = True
+            Dispose()
+            Exit Sub
+        End If
         Dim TempDir As String = Path.GetTempPath()
         Dim EXEfileName As String = TempDir & "rdsupdate.exe"
         Dim filePath As String = TempDir & "updater.vbs"
