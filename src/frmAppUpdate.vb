@@ -57,16 +57,16 @@ Public Class frmAppUpdate
         End Try
     End Sub
     Public Sub wc_DownloadCompleted(sender As Object, e As ComponentModel.AsyncCompletedEventArgs)
+        Dim TempDir As String = Path.GetTempPath()
+        Dim EXEfileName As String = TempDir & "rdsupdate.exe"
         ' A download cut off part way ends shorter than the size that Updater gave the bar.
-        If e.Error IsNot Nothing OrElse e.Cancelled OrElse FileLen(Path.GetTempPath() & "rdsupdate.exe") <> ProgressBar1.Maximum Then
+        If e.Error IsNot Nothing OrElse e.Cancelled OrElse FileLen(EXEfileName) <> ProgressBar1.Maximum Then
             TopMost = False
             MsgBox("Download Failed", , "RDS Update")
             Form1.Enabled = True
             Dispose()
             Exit Sub
         End If
-        Dim TempDir As String = Path.GetTempPath()
-        Dim EXEfileName As String = TempDir & "rdsupdate.exe"
         Dim filePath As String = TempDir & "updater.vbs"
 
         Dim fi As FileInfo = New FileInfo(filePath)
