@@ -9,14 +9,10 @@ Module mdGetUserData
     ''' </summary>
     Public Sub GetInfo()
 
-        Dim hServer As String
         UserData = Nothing
-        hServer = My.Computer.Name
+        Dim sessions = RDPInfo.ListUsers(My.Computer.Name)
 
-        Dim useinfo = New List(Of RDPSession)()
-        useinfo = RDPInfo.ListUsers(hServer)
-
-        For Each rdpSession As RDPSession In useinfo
+        For Each rdpSession As RDPSession In sessions
             If rdpSession.UserName <> "" And rdpSession.SessionId <> 65536 Then
                 ' Each row is a String(7), and only indexes 0 to 6 are filled.
                 Dim data(7) As String
@@ -25,7 +21,7 @@ Module mdGetUserData
                 data(1) = rdpSession.UserName
                 data(2) = rdpSession.IPAddress
 
-                data(3) = rdpSession.Client.ToString
+                data(3) = rdpSession.Client
                 data(4) = rdpSession.ConnectionState.ToString   'Disconnected,Connected,ConnectState,Idle,Listen,Reset,Down,Init, Active
                 data(5) = CStr(rdpSession.sessionInfo.LogonTime.ToLocalTime)
                 data(6) = CStr(rdpSession.sessionInfo.LastInputTime.ToLocalTime)
@@ -41,8 +37,8 @@ Module mdGetUserData
                 ' same culture CStr used.
                 If data(4) = "Active" Then
                     If data(6) <> "" Then
-                        Dim f5 As DateTime = Convert.ToDateTime(data(6))
-                        If CStr(DateDiff(DateInterval.Second, f5, Now)) >= 30 Then
+                        Dim lastInput As DateTime = Convert.ToDateTime(data(6))
+                        If DateDiff(DateInterval.Second, lastInput, Now) >= 30 Then
                             data(4) = "NotActive"
                         End If
                     End If
@@ -64,7 +60,7 @@ Module mdGetUserData
                 data = Nothing
             End If
         Next
-        useinfo.Clear()
+        sessions.Clear()
 
     End Sub
 
