@@ -3,7 +3,7 @@ Imports System.Net
 
 Namespace RDS_Shadow
 Public Class frmAppUpdate
-    Private WithEvents wc As New Net.WebClient
+    Private WithEvents wc As New WebClient
 
 
     Private Sub frmAppUpdate_Load(sender As Object, e As EventArgs) Handles MyBase.Load
@@ -18,7 +18,7 @@ Public Class frmAppUpdate
         Catch ex As Exception
         End Try
         ProgressBar1.Maximum = ExeSize
-        If ExeSize = Nothing Then
+        If ExeSize = 0 Then
             Form1.Enabled = True
             MsgBox("Download Failed" & vbCrLf & "Неверный размер файла", , "RDS Update")
             Dispose()
@@ -31,23 +31,20 @@ Public Class frmAppUpdate
     Public Function GetFileSize(url As String) As Long
         Using webClient As New WebClient()
             Using webClient.OpenRead(url)
-                Return Long.Parse(webClient.ResponseHeaders("Content-Length").ToString())
+                Return Long.Parse(webClient.ResponseHeaders("Content-Length"))
             End Using
         End Using
     End Function
     Public Sub DownloadEXE()
         Try
             AddHandler wc.DownloadFileCompleted, AddressOf wc_DownloadCompleted
-            Dim saveFD As New SaveFileDialog
-
-            Dim Link As String = Form1.UpdateEXEFileLink
             Dim TempDir As String = Path.GetTempPath()
             Dim FilePath As String = TempDir & "rdsupdate.exe"
             If File.Exists(FilePath) Then
                 My.Computer.FileSystem.DeleteFile(FilePath)
             End If
             ProgressBar1.Value = 0
-            wc.DownloadFileAsync(New Uri(Link), FilePath)
+            wc.DownloadFileAsync(New Uri(Form1.UpdateEXEFileLink), FilePath)
 
         Catch ex As Exception
             TopMost = False
@@ -69,8 +66,7 @@ Public Class frmAppUpdate
         End If
         Dim filePath As String = TempDir & "updater.vbs"
 
-        Dim fi As FileInfo = New FileInfo(filePath)
-        Using sw As StreamWriter = fi.CreateText()
+        Using sw = File.CreateText(filePath)
             sw.WriteLine("Dim objFso : Set objFso= CreateObject(""Scripting.FileSystemObject"")")
             sw.WriteLine("Dim oShell : Set oShell = CreateObject(""WScript.Shell"")")
             sw.WriteLine("path  = ""taskkill /im """"" & appName & ".exe"""" /f""")
@@ -105,8 +101,7 @@ Public Class frmAppUpdate
     End Sub
     Private Sub WebClient_DownloadProgressChanged(sender As Object, e As DownloadProgressChangedEventArgs) Handles wc.DownloadProgressChanged
         Try
-            Dim bytesReceived As Long = e.BytesReceived
-            ProgressBar1.Value = bytesReceived
+            ProgressBar1.Value = e.BytesReceived
             ProgressBar1.Refresh()
         Catch ex As Exception
             MsgBox("ERROR WebClient_DownloadProgressChanged: " & ex.Message)
