@@ -18,9 +18,8 @@ Module TaskScheduller
         TaskDefinition.Settings.StartWhenAvailable = True
         TaskDefinition.Settings.Hidden = False
         ' 9 is a logon trigger, limited below to MyLOGIN.
-        Dim TaskTrigger = TaskDefinition.Triggers.Create(9)
-        With TaskTrigger
-            .delay = "PT10S" 'PT40S == delay start app by 40 sec, after logon on Windows
+        With TaskDefinition.Triggers.Create(9)
+            .delay = "PT10S" 'PT10S == delay start app by 10 sec, after logon on Windows
             .Id = "LogonTriggerId"
             .UserId = MyLOGIN
             .Enabled = True
