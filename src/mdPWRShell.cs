@@ -51,17 +51,14 @@ namespace RDS_Shadow
                 My.MyProject.Forms.Form1.MessageForm("");
                 pwr.Close();
                 pwr.Dispose();
-                result = Operators.CompareString(error, "", false) == 0;
+                result = error == "";
             }
-            catch (Exception ex)
+            catch (Exception)
             {
-                ProjectData.SetProjectError(ex);
-                Exception exception = ex;
                 My.MyProject.Forms.Form1.MessageForm("PWRShell Ошибка");
                 Thread.Sleep(1000);
                 My.MyProject.Forms.Form1.MessageForm("");
                 result = false;
-                ProjectData.ClearProjectError();
             }
             return result;
         }
